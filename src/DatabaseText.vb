@@ -615,6 +615,18 @@ Module DatabaseText
         End Try
     End Sub
     ''' <summary>
+    ''' The MyPiece-th piece of MyLine, counted from 1, each piece ended by MySeperator. Asking
+    ''' for a piece the line does not have raises an error.
+    ''' </summary>
+    Public Function fGetPiece(ByVal MyLine As String, ByVal MyPiece As Integer, ByVal MySeperator As String) As String
+        Dim MyPieces As String() = MyLine.Split(New String() {MySeperator}, StringSplitOptions.None)
+        ' What follows the last separator ends no piece.
+        If MyPiece < 1 Or MyPiece > MyPieces.Length - 1 Then
+            Throw New ArgumentOutOfRangeException("MyPiece", "The line has no piece " & MyPiece & ".")
+        End If
+        Return MyPieces(MyPiece - 1)
+    End Function
+    ''' <summary>
     ''' Returns False when the value in column MyWorkLoss is already used by another row of
     ''' MyTableName. Table and column names are put into the SQL text, so they must come from the
     ''' code. A Nothing value is matched as an empty string.

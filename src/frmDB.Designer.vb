@@ -143,6 +143,7 @@ Partial Class frmDB
         '
         'frmDB
         '
+        Me.ClientSize = New System.Drawing.Size(240, 279)
         Me.Controls.Add(Me.pnlDB)
         Me.MaximizeBox = False
         Me.MinimizeBox = False

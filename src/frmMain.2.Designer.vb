@@ -225,6 +225,7 @@ Partial Class frmMain
         Me.tbrMain.Buttons.Add(Me.tbbPost)
         Me.tbrMain.Buttons.Add(Me.tbbMaint)
         Me.tbrMain.ImageList = Me.ImageList1
+        Me.tbrMain.Dock = System.Windows.Forms.DockStyle.Bottom
         '
         'tbbSearch
         '
@@ -1066,6 +1067,7 @@ Partial Class frmMain
         Me.Controls.Add(Me.pnlView)
         Me.Controls.Add(Me.tbrMain)
         Me.Menu = Me.mmuMain
+        Me.ClientSize = New System.Drawing.Size(240, 300)
         Me.Text = "Selnorex Music"
 
     End Sub

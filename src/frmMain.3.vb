@@ -80,7 +80,7 @@ Partial Public Class frmMain
         ' gvDemoTimeLeft holds the days elapsed since the database file was created, not the days
         ' remaining. For example, a file created 10 days ago gives 10.
         If gvDemoVersion Then
-            devC = GetCreationTime(Setting.GetFileName)
+            devC = System.IO.File.GetCreationTime(Setting.GetFileName)
             gvDemoTimeLeft = DateDiff(DateInterval.Day, devC, Now)
         End If
 
@@ -219,7 +219,7 @@ Partial Public Class frmMain
         ' The manager comes from the same dtRecords object the grid binds to, so its Position
         ' follows the grid's current row.
         myCurrencyManager = CType(Me.BindingContext(dtRecords), CurrencyManager)
-        dgdEnquire.DataSource = Me.dtRecords
+        dgdEnquire.DataSource = dtRecords
 
         ' ClearVisuals emptied the three detail combos, so they are refilled here from the lookup
         ' tables.
