@@ -730,8 +730,8 @@ Module DatabaseText
         Try
             Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
             Dim da As New SqlCeDataAdapter(SQLText, mycn)
-            da.Fill(dsMusic, "tRecords")
-            Return True
+            ' A search that finds no row returns False, so its callers say "No records found.".
+            Return da.Fill(dsMusic, "tRecords") > 0
         Catch ex As SqlCeException
             ShowWaitCursor(False)
             MsgBox("Unable to complete search." & vbCr & "Check search parameters.", MsgBoxStyle.OKOnly, gvMsgHeader)

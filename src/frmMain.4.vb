@@ -257,7 +257,7 @@ Partial Public Class frmMain
         EnqButtonBrowse()
         gvInputMode = "Browse"
         Try
-            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "" Then
+            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "" Then
                 PopulateView(CInt(dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 17)))
             End If
         Catch
@@ -324,7 +324,7 @@ Partial Public Class frmMain
         If msg = MsgBoxResult.No Then
             Exit Sub
         End If
-        If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "" Then
+        If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "" Then
             mydgdrow = dgdEnquire.CurrentRowIndex
         Else
             mydgdrow = -1

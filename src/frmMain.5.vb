@@ -73,8 +73,8 @@ Partial Public Class frmMain
         Try
             ' VB And evaluates both sides, so Item is read even when CurrentRowIndex is -1. On an
             ' empty grid that throws IndexOutOfRangeException, and the Catch turns it into the
-            ' same message.
-            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "" Then
+            ' same message; a grid that gives DBNull for its empty new row gives "" here.
+            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "" Then
                 ' Zero is passed here, while the View export passes the current row's id.
                 DatabaseText.gpDbExport(0)
             Else
@@ -88,7 +88,7 @@ Partial Public Class frmMain
     Private Sub dgdEnquire_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgdEnquire.Click
 
         Try
-            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "" Then
+            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "" Then
                 ' Column 17 is read as the record id. Reordering the grid's columns changes which
                 ' record is loaded.
                 gvRecordId = dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 17)
@@ -102,7 +102,7 @@ Partial Public Class frmMain
 
     Private Sub ButtonView_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView_Export.Click
         Try
-            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "" Then
+            If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "" Then
                 DatabaseText.gpDbExport(CInt(dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 17)))
             Else
                 MsgBox("No records to export.", MsgBoxStyle.OKOnly, gvMsgHeader)

@@ -17,8 +17,8 @@ Public Module TestProgram
     ''' </summary>
     Public Function Start(Optional ByVal Folder As String = Nothing) As frmMain
         Environment.CurrentDirectory = If(Folder, NewFolder())
-        dsMusic.Clear()
-        dtRecords.Columns.Clear()
+        dsMusic = New DataSet("Music")
+        dtRecords = dsMusic.Tables.Add("tRecords")
         gvDatabaseName = "data.sdf"
         gvDemoVersion = False
         gvDemoTimeLeft = 0

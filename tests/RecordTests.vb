@@ -1,0 +1,349 @@
+Public Class RecordTests
+    Implements IDisposable
+
+    Private ReadOnly Main As frmMain = Start()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Close()
+    End Sub
+
+    Private Sub Toolbar(ByVal Button As ToolBarButton)
+        Main.tbrMain_ButtonClick(Main.tbrMain, New ToolBarButtonClickEventArgs(Button))
+    End Sub
+
+    ''' <summary>Postings, Insert, the details, Update.</summary>
+    Private Sub Post(ByVal Title As String, ByVal Artist As String, ByVal Category As String, ByVal Rating As String, ByVal Type As String, ByVal PlayTime As String, ByVal Released As String)
+        Toolbar(Main.tbbPost)
+        Main.btnInput_Insert.PerformClick()
+        Main.txtDetails_Title.Text = Title
+        Main.txtDetails_Artist.Text = Artist
+        Main.txtDetails_Producer.Text = "Producer of " & Title
+        Main.txtDetails_Album.Text = "Album of " & Title
+        Main.cboDetails_Category.SelectedItem = Category
+        Main.cboDetails_Rate.SelectedItem = Rating
+        Main.cboDetails_Type.SelectedItem = Type
+        Main.txtDetails_TrackNo.Text = "3"
+        Main.txtDetails_PlayTime.Text = PlayTime
+        Main.txtDetails_Released.Text = Released
+        Main.txtDetails_Studio.Text = "Abbey"
+        Main.txtDetails_Lyrics.Text = "Lyricist"
+        Main.txtDetails_Music.Text = "Composer"
+        Main.txtDetails_Search.Text = "key"
+        Main.txtDetails_Remarks.Text = "fine"
+        Main.btnInput_Update.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub InsertStoresTheRecordWithTheChosenLookups()
+        Post("Song", "Singer", "Jazz", "Good", "Vinyl 45", "3.45", "1999")
+        Assert.Equal("Record updated successfully!", Dialogs.Last)
+        Dim Row As DataRow = Query("Select R.*, C.iDescription Category, X.iDescription Rating, T.iDescription Type From tRecords R, tCategory C, tRate X, tType T Where C.iCategoryId = R.iCategoryId And X.iRateId = R.iRateId And T.iTypeId = R.iTypeId").Rows(0)
+        Assert.Equal("Song", Row("iTitle"))
+        Assert.Equal("Singer", Row("iArtist"))
+        Assert.Equal("Album of Song", Row("iAlbum"))
+        Assert.Equal("Jazz", Row("Category"))
+        Assert.Equal("Good", Row("Rating"))
+        Assert.Equal("Vinyl 45", Row("Type"))
+        Assert.Equal(3.45D, Row("iPlay_Time"))
+        Assert.Equal(1999, CInt(Row("iYear_Released")))
+        Assert.Equal("Lyricist", Row("iLyrics_by"))
+        Assert.Equal("fine", Row("iRemarks"))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateRefusesARecordWithoutTitleOrLookups()
+        Toolbar(Main.tbbPost)
+        Main.btnInput_Insert.PerformClick()
+        Main.btnInput_Update.PerformClick()
+        Assert.Equal("Please enter title.", Dialogs.Last)
+        Main.txtDetails_Title.Text = "Song"
+        Main.btnInput_Update.PerformClick()
+        Assert.Equal("Please select category.", Dialogs.Last)
+        Main.cboDetails_Category.SelectedItem = "Rock"
+        Main.btnInput_Update.PerformClick()
+        Assert.Equal("Please select rating.", Dialogs.Last)
+        Main.cboDetails_Rate.SelectedItem = "Good"
+        Main.btnInput_Update.PerformClick()
+        Assert.Equal("Please select type.", Dialogs.Last)
+        Assert.Equal(0, Query("Select * from tRecords").Rows.Count)
+    End Sub
+
+    Private Sub Search(ByVal Field As String, ByVal Operation As String, ByVal Text As String, Optional ByVal Order As String = "Title")
+        Toolbar(Main.tbbSearch)
+        Main.cboSearch_Fields1.SelectedItem = Field
+        Main.cboSearch_Type1.SelectedItem = Operation
+        Main.txtSearch_Text1.Text = Text
+        Main.cboSearch_Order.SelectedItem = Order
+        Main.btnSearch_Search.PerformClick()
+    End Sub
+
+    Private Function GridTitles() As String
+        Dim Titles As New List(Of String)
+        For Each Row As DataRow In dtRecords.Rows
+            Titles.Add(CStr(Row("iTitle")))
+        Next
+        Return String.Join(",", Titles)
+    End Function
+
+    Private Sub PostThree()
+        Post("Beta", "Singer", "Jazz", "Good", "CD", "4.5", "1990")
+        Post("alpha", "Band", "Rock", "Poor", "Mp3", "2.25", "1985")
+        Post("Gamma", "singer two", "Jazz", "Excellent", "CD", "6", "2001")
+    End Sub
+
+    <Fact>
+    Public Sub SearchListsTheMatchingRecordsInTheChosenOrder()
+        PostThree()
+        Search("Artist", "contains", "SING")
+        Assert.Equal("2", Main.lblSearch_Found.Text)
+        Assert.Equal("Beta,Gamma", GridTitles())
+        Search("Category", "equal", "jazz", "Play_Time")
+        Assert.Equal("Beta,Gamma", GridTitles())
+        Search("Play_Time", "greater", "3", "Year_Released")
+        Assert.Equal("Beta,Gamma", GridTitles())
+        Search("Title", "like", "a")
+        Assert.Equal("alpha", GridTitles())
+        Search("Rating", "not equal", "Good", "Rating")
+        Assert.Equal("Gamma,alpha", GridTitles())
+        Main.cboSearch_Fields2.SelectedItem = "Type"
+        Main.cboSearch_Type2.SelectedItem = "not like"
+        Main.txtSearch_Text2.Text = "Mp"
+        Main.cboSearch_Fields3.SelectedItem = "Year_Released"
+        Main.cboSearch_Type3.SelectedItem = "less"
+        Main.txtSearch_Text3.Text = "2000"
+        Main.btnSearch_Search.PerformClick()
+        Assert.Equal("", GridTitles())
+        Assert.Equal("No records found.", Dialogs.Last)
+    End Sub
+
+    <Fact>
+    Public Sub SearchChecksItsCriteria()
+        Search("<Search Field>", "contains", "x")
+        Assert.Equal("Select field to search on (1).", Dialogs.Last)
+        Search("Artist", "contains", "")
+        Assert.Equal("Enter search criteria (1).", Dialogs.Last)
+        Search("Track_Number", "equal", "three")
+        Assert.Equal("search criteria must be a numeric value (1).", Dialogs.Last)
+        Search("Year_Released", "like", "1999")
+        Assert.Equal("[Contain, Like, Not Like] cannot be used with numeric searches.", Dialogs.Last)
+        Search("Artist", "contains", "x")
+        Main.txtSearch_Text2.Text = "y"
+        Main.btnSearch_Search.PerformClick()
+        Assert.Equal("Select field to search on (2).", Dialogs.Last)
+    End Sub
+
+    <Fact>
+    Public Sub ClearEmptiesTheSearchAndRefreshRunsItAgain()
+        PostThree()
+        Search("Artist", "contains", "sing")
+        Post("Delta", "Singer", "Rock", "Poor", "CD", "1", "1970")
+        Main.btnEnquire_Refresh.PerformClick()
+        Assert.Equal("Beta,Delta,Gamma", GridTitles())
+        Main.btnSearch_Cancel.PerformClick()
+        Assert.Equal("", Main.txtSearch_Text1.Text)
+        Assert.Equal(0, Main.cboSearch_Fields1.SelectedIndex)
+        Assert.Equal("0", Main.lblSearch_Found.Text)
+        Assert.Equal(0, dtRecords.Rows.Count)
+    End Sub
+
+    Private Sub Enquire(ByVal Statistic As String)
+        Toolbar(Main.tbbEnquire)
+        Main.cboEnquire_Type.SelectedItem = Statistic
+        Main.btnEnquire_Type.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub EnquiriesListTheStatisticsRows()
+        Enquire("Longest Tracks")
+        Assert.Equal("No records found.", Dialogs.Last)
+        PostThree()
+        Enquire("Longest Tracks")
+        Assert.Equal("Gamma", GridTitles())
+        Enquire("Shortest Tracks")
+        Assert.Equal("alpha", GridTitles())
+        Enquire("Earliest Released")
+        Assert.Equal("alpha", GridTitles())
+        Enquire("Newest Records")
+        Assert.Equal("3", Main.lblSearch_Found.Text)
+    End Sub
+
+    ''' <summary>A click on row Row of the Enquiries grid.</summary>
+    Private Sub ClickRow(ByVal Row As Integer)
+        Toolbar(Main.tbbEnquire)
+        Application.DoEvents()
+        Main.dgdEnquire.CurrentRowIndex = Row
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.dgdEnquire, New Object() {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub AClickOnARowShowsTheRecordAndViewMovesThroughTheResults()
+        PostThree()
+        Search("Artist", "contains", "n", "Title")
+        ClickRow(1)
+        Assert.Equal("Beta", Main.txtDetails_Title.Text)
+        Assert.Equal("Singer", Main.txtDetails_Artist.Text)
+        Assert.Equal("Album of Beta", Main.txtDetails_Album.Text)
+        Assert.Equal("Jazz", Main.cboDetails_Category.Text)
+        Assert.Equal("Good", Main.cboDetails_Rate.Text)
+        Assert.Equal("CD", Main.cboDetails_Type.Text)
+        Assert.Equal("4.50", Main.txtDetails_PlayTime.Text)
+        Assert.Equal("1990", Main.txtDetails_Released.Text)
+        Assert.Equal("Lyricist", Main.txtDetails_Lyrics.Text)
+        Toolbar(Main.tbbView)
+        Main.btnView_Next.PerformClick()
+        Assert.Equal("Gamma", Main.txtDetails_Title.Text)
+        Main.btnView_Next.PerformClick()
+        Assert.Equal("Gamma", Main.txtDetails_Title.Text)
+        Main.btnView_Start.PerformClick()
+        Assert.Equal("alpha", Main.txtDetails_Title.Text)
+        Main.btnView_prior.PerformClick()
+        Assert.Equal("alpha", Main.txtDetails_Title.Text)
+        Main.btnView_End.PerformClick()
+        Assert.Equal("Gamma", Main.txtDetails_Title.Text)
+        Main.btnView_prior.PerformClick()
+        Assert.Equal("Beta", Main.txtDetails_Title.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EditChangesTheShownRecord()
+        PostThree()
+        Search("Title", "equal", "Beta")
+        ClickRow(0)
+        Toolbar(Main.tbbPost)
+        Main.btnInput_Edit.PerformClick()
+        Main.txtDetails_Title.Text = "Beta 2"
+        Main.cboDetails_Rate.SelectedItem = "Average"
+        Main.btnInput_Update.PerformClick()
+        Assert.Equal("Record updated successfully!", Dialogs.Last)
+        Dim Rows As DataTable = Query("Select iTitle, iRateId, iArtist from tRecords Where iTitle Like 'Beta%'")
+        Assert.Equal(1, Rows.Rows.Count)
+        Assert.Equal("Beta 2", Rows.Rows(0)("iTitle"))
+        Assert.Equal(Array.IndexOf(gvRateSamples, "Average") + 1, CInt(Rows.Rows(0)("iRateId")))
+        Assert.Equal("Singer", Rows.Rows(0)("iArtist"))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheRecordFromTheDatabaseAndTheGrid()
+        PostThree()
+        Search("Artist", "contains", "n")
+        ClickRow(0)
+        Toolbar(Main.tbbPost)
+        Dialogs.Answer(MsgBoxResult.Yes)
+        Main.btnInput_Delete.PerformClick()
+        Assert.Equal("Record deleted!", Dialogs.Last)
+        Assert.Equal(0, Query("Select * from tRecords Where iTitle = 'alpha'").Rows.Count)
+        Assert.Equal("Beta,Gamma", GridTitles())
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateStoresASecondRecordWithTheSameDetails()
+        PostThree()
+        Search("Title", "equal", "Gamma")
+        ClickRow(0)
+        Toolbar(Main.tbbPost)
+        Main.btnInput_Duplicate.PerformClick()
+        Main.btnInput_Update.PerformClick()
+        Assert.Equal("Record updated successfully!", Dialogs.Last)
+        Dim Rows As DataTable = Query("Select iArtist, iCategoryId, iRateId, iTypeId, iPlay_Time from tRecords Where iTitle = 'Gamma'")
+        Assert.Equal(2, Rows.Rows.Count)
+        For Each Column As DataColumn In Rows.Columns
+            Assert.Equal(Rows.Rows(0)(Column), Rows.Rows(1)(Column))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EditDeleteAndDuplicateNeedAShownRecord()
+        Toolbar(Main.tbbPost)
+        Main.btnInput_Edit.PerformClick()
+        Assert.Equal("No record to edit.", Dialogs.Last)
+        Main.btnInput_Delete.PerformClick()
+        Assert.Equal("No record to delete.", Dialogs.Last)
+        Main.btnInput_Duplicate.PerformClick()
+        Assert.Equal("No record to duplicate.", Dialogs.Last)
+    End Sub
+
+    <Fact>
+    Public Sub BrowseShowsAnImageAndKeepsItsPath()
+        Dim Picture As String = Path.GetFullPath("cover.png")
+        Using Image As New Drawing.Bitmap(8, 8)
+            Image.Save(Picture, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        File.WriteAllText("notes.txt", "not an image")
+        Toolbar(Main.tbbPost)
+        Main.btnInput_Insert.PerformClick()
+        Main.tclDetails.SelectedTab = Main.tpgImage
+        Dialogs.Answer(Path.GetFullPath("notes.txt"))
+        Main.btnDetails_Browse.PerformClick()
+        Assert.Null(Main.pbxDetails_Image.Image)
+        Assert.Equal("", Main.txtDetails_Path.Text)
+        Dialogs.Answer(Picture)
+        Main.btnDetails_Browse.PerformClick()
+        Assert.NotNull(Main.pbxDetails_Image.Image)
+        Assert.Equal(Picture, Main.txtDetails_Path.Text)
+        Main.txtDetails_Title.Text = "Pictured"
+        Main.cboDetails_Category.SelectedItem = "Rock"
+        Main.cboDetails_Rate.SelectedItem = "Good"
+        Main.cboDetails_Type.SelectedItem = "CD"
+        Main.btnInput_Update.PerformClick()
+        Assert.Equal(Picture, Query("Select iImage from tRecords").Rows(0)(0))
+        Search("Title", "equal", "Pictured")
+        ClickRow(0)
+        Assert.NotNull(Main.pbxDetails_Image.Image)
+        Toolbar(Main.tbbPost)
+        Main.btnInput_Edit.PerformClick()
+        Main.tclDetails.SelectedTab = Main.tpgImage
+        Main.btnDetails_Clear.PerformClick()
+        Assert.Null(Main.pbxDetails_Image.Image)
+        Assert.Equal("", Main.txtDetails_Path.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesTheResultsOrTheShownRecord()
+        Toolbar(Main.tbbEnquire)
+        Main.btnEnquire_Export.PerformClick()
+        Assert.Equal("No records to export.", Dialogs.Last)
+        PostThree()
+        Search("Artist", "contains", "n")
+        Dialogs.Answer(Path.GetFullPath("all.txt"))
+        Main.btnEnquire_Export.PerformClick()
+        Assert.Equal("File exported successfully.", Dialogs.Last)
+        Dim Lines As String() = File.ReadAllLines("all.txt")
+        Assert.Equal(4, Lines.Length)
+        Assert.StartsWith("Title,Artist,Producer,Album,Category,Rating,Type,Track No.,Play Time,", Lines(0))
+        Assert.StartsWith("alpha,Band,Producer of alpha,Album of alpha,Rock,Poor,Mp3,3,2.25", Lines(1))
+        ClickRow(2)
+        Toolbar(Main.tbbView)
+        Dialogs.Answer(Path.GetFullPath("one.txt"))
+        Main.btnView_Export.PerformClick()
+        Lines = File.ReadAllLines("one.txt")
+        Assert.Equal(2, Lines.Length)
+        Assert.StartsWith("Gamma,singer two,", Lines(1))
+    End Sub
+
+    <Fact>
+    Public Sub EveryButtonAndMenuItemShowsItsPanelAndExitCloses()
+        Dim Clicks As New List(Of KeyValuePair(Of Object, Panel)) From {
+            New KeyValuePair(Of Object, Panel)(Main.tbbSearch, Main.pnlSearch),
+            New KeyValuePair(Of Object, Panel)(Main.tbbEnquire, Main.pnlEnquire),
+            New KeyValuePair(Of Object, Panel)(Main.tbbView, Main.pnlView),
+            New KeyValuePair(Of Object, Panel)(Main.tbbPost, Main.pnlPost),
+            New KeyValuePair(Of Object, Panel)(Main.tbbMaint, Main.pnlMaintenance),
+            New KeyValuePair(Of Object, Panel)(Main.MenuItem1, Main.pnlAbout),
+            New KeyValuePair(Of Object, Panel)(Main.mitSearch, Main.pnlSearch),
+            New KeyValuePair(Of Object, Panel)(Main.mitEnquire, Main.pnlEnquire),
+            New KeyValuePair(Of Object, Panel)(Main.mitView, Main.pnlView),
+            New KeyValuePair(Of Object, Panel)(Main.MenuItem4, Main.pnlPost),
+            New KeyValuePair(Of Object, Panel)(Main.MenuItem8, Main.pnlMaintenance)}
+        For Each Click As KeyValuePair(Of Object, Panel) In Clicks
+            If TypeOf Click.Key Is ToolBarButton Then
+                Toolbar(CType(Click.Key, ToolBarButton))
+            Else
+                CType(Click.Key, MenuItem).PerformClick()
+            End If
+            ' View and Postings bring their details tabs up in front of the panel.
+            Assert.InRange(Main.Controls.GetChildIndex(Click.Value), 0, 1)
+        Next
+        Main.mitExit.PerformClick()
+        Assert.False(Main.Visible)
+    End Sub
+End Class
