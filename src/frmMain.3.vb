@@ -239,7 +239,7 @@ Partial Public Class frmMain
         If gvDemoTimeLeft >= gvDemoTimeLimit And gvDemoVersion Then
 
             ' Once the trial is over, choosing No closes the main form, and so does a rejected
-            ' serial number.
+            ' serial number. The close is posted, so it runs once Load has finished.
             If MsgBox("Trial period has expired." & vbCr _
                      & "For information to activate this software visit www.vendor-site.example or" & vbCr _
                      & "Click YES to enter Serial Number.", MsgBoxStyle.YesNo, gvMsgHeader) = MsgBoxResult.Yes Then
@@ -253,10 +253,10 @@ Partial Public Class frmMain
                     lblAbout.Text = "Version (" & gvVersionNo & ")"
                 Else
                     sMsg = MsgBox("Incorrect Serial No.", MsgBoxStyle.OKOnly, gvMsgHeader)
-                    Me.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 End If
             Else
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             End If
         ElseIf gvDemoTimeLeft < gvDemoTimeLimit And gvDemoVersion Then
 

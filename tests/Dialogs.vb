@@ -13,10 +13,12 @@ Public Class Dialogs
     Private Shared WithEvents Watch As Timer
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    ''' <summary>Forgets what was said and answered, and starts watching on this thread.</summary>
+    ''' <summary>
+    ''' Forgets what was said, and starts watching on this thread. Answers already given stay for
+    ''' the dialogs to come, such as those of a start.
+    ''' </summary>
     Public Shared Sub Reset()
         Said.Clear()
-        Answers.Clear()
         Handled.Clear()
         If Watch Is Nothing Then
             Watch = New Timer With {.Interval = 20}

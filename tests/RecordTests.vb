@@ -1,41 +1,9 @@
 Public Class RecordTests
-    Implements IDisposable
-
-    Private ReadOnly Main As frmMain = Start()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Main.Close()
-    End Sub
-
-    Private Sub Toolbar(ByVal Button As ToolBarButton)
-        Main.tbrMain_ButtonClick(Main.tbrMain, New ToolBarButtonClickEventArgs(Button))
-    End Sub
-
-    ''' <summary>Postings, Insert, the details, Update.</summary>
-    Private Sub Post(ByVal Title As String, ByVal Artist As String, ByVal Category As String, ByVal Rating As String, ByVal Type As String, ByVal PlayTime As String, ByVal Released As String)
-        Toolbar(Main.tbbPost)
-        Main.btnInput_Insert.PerformClick()
-        Main.txtDetails_Title.Text = Title
-        Main.txtDetails_Artist.Text = Artist
-        Main.txtDetails_Producer.Text = "Producer of " & Title
-        Main.txtDetails_Album.Text = "Album of " & Title
-        Main.cboDetails_Category.SelectedItem = Category
-        Main.cboDetails_Rate.SelectedItem = Rating
-        Main.cboDetails_Type.SelectedItem = Type
-        Main.txtDetails_TrackNo.Text = "3"
-        Main.txtDetails_PlayTime.Text = PlayTime
-        Main.txtDetails_Released.Text = Released
-        Main.txtDetails_Studio.Text = "Abbey"
-        Main.txtDetails_Lyrics.Text = "Lyricist"
-        Main.txtDetails_Music.Text = "Composer"
-        Main.txtDetails_Search.Text = "key"
-        Main.txtDetails_Remarks.Text = "fine"
-        Main.btnInput_Update.PerformClick()
-    End Sub
+    Inherits ProgramTest
 
     <Fact>
     Public Sub InsertStoresTheRecordWithTheChosenLookups()
-        Post("Song", "Singer", "Jazz", "Good", "Vinyl 45", "3.45", "1999")
+        Post(Main, "Song", "Singer", "Jazz", "Good", "Vinyl 45", "3.45", "1999")
         Assert.Equal("Record updated successfully!", Dialogs.Last)
         Dim Row As DataRow = Query("Select R.*, C.iDescription Category, X.iDescription Rating, T.iDescription Type From tRecords R, tCategory C, tRate X, tType T Where C.iCategoryId = R.iCategoryId And X.iRateId = R.iRateId And T.iTypeId = R.iTypeId").Rows(0)
         Assert.Equal("Song", Row("iTitle"))
@@ -52,7 +20,7 @@ Public Class RecordTests
 
     <Fact>
     Public Sub UpdateRefusesARecordWithoutTitleOrLookups()
-        Toolbar(Main.tbbPost)
+        Toolbar(Main, Main.tbbPost)
         Main.btnInput_Insert.PerformClick()
         Main.btnInput_Update.PerformClick()
         Assert.Equal("Please enter title.", Dialogs.Last)
@@ -69,7 +37,7 @@ Public Class RecordTests
     End Sub
 
     Private Sub Search(ByVal Field As String, ByVal Operation As String, ByVal Text As String, Optional ByVal Order As String = "Title")
-        Toolbar(Main.tbbSearch)
+        Toolbar(Main, Main.tbbSearch)
         Main.cboSearch_Fields1.SelectedItem = Field
         Main.cboSearch_Type1.SelectedItem = Operation
         Main.txtSearch_Text1.Text = Text
@@ -86,9 +54,9 @@ Public Class RecordTests
     End Function
 
     Private Sub PostThree()
-        Post("Beta", "Singer", "Jazz", "Good", "CD", "4.5", "1990")
-        Post("alpha", "Band", "Rock", "Poor", "Mp3", "2.25", "1985")
-        Post("Gamma", "singer two", "Jazz", "Excellent", "CD", "6", "2001")
+        Post(Main, "Beta", "Singer", "Jazz", "Good", "CD", "4.5", "1990")
+        Post(Main, "alpha", "Band", "Rock", "Poor", "Mp3", "2.25", "1985")
+        Post(Main, "Gamma", "singer two", "Jazz", "Excellent", "CD", "6", "2001")
     End Sub
 
     <Fact>
@@ -136,7 +104,7 @@ Public Class RecordTests
     Public Sub ClearEmptiesTheSearchAndRefreshRunsItAgain()
         PostThree()
         Search("Artist", "contains", "sing")
-        Post("Delta", "Singer", "Rock", "Poor", "CD", "1", "1970")
+        Post(Main, "Delta", "Singer", "Rock", "Poor", "CD", "1", "1970")
         Main.btnEnquire_Refresh.PerformClick()
         Assert.Equal("Beta,Delta,Gamma", GridTitles())
         Main.btnSearch_Cancel.PerformClick()
@@ -147,7 +115,7 @@ Public Class RecordTests
     End Sub
 
     Private Sub Enquire(ByVal Statistic As String)
-        Toolbar(Main.tbbEnquire)
+        Toolbar(Main, Main.tbbEnquire)
         Main.cboEnquire_Type.SelectedItem = Statistic
         Main.btnEnquire_Type.PerformClick()
     End Sub
@@ -169,7 +137,7 @@ Public Class RecordTests
 
     ''' <summary>A click on row Row of the Enquiries grid.</summary>
     Private Sub ClickRow(ByVal Row As Integer)
-        Toolbar(Main.tbbEnquire)
+        Toolbar(Main, Main.tbbEnquire)
         Application.DoEvents()
         Main.dgdEnquire.CurrentRowIndex = Row
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.dgdEnquire, New Object() {EventArgs.Empty})
@@ -189,7 +157,7 @@ Public Class RecordTests
         Assert.Equal("4.50", Main.txtDetails_PlayTime.Text)
         Assert.Equal("1990", Main.txtDetails_Released.Text)
         Assert.Equal("Lyricist", Main.txtDetails_Lyrics.Text)
-        Toolbar(Main.tbbView)
+        Toolbar(Main, Main.tbbView)
         Main.btnView_Next.PerformClick()
         Assert.Equal("Gamma", Main.txtDetails_Title.Text)
         Main.btnView_Next.PerformClick()
@@ -209,7 +177,7 @@ Public Class RecordTests
         PostThree()
         Search("Title", "equal", "Beta")
         ClickRow(0)
-        Toolbar(Main.tbbPost)
+        Toolbar(Main, Main.tbbPost)
         Main.btnInput_Edit.PerformClick()
         Main.txtDetails_Title.Text = "Beta 2"
         Main.cboDetails_Rate.SelectedItem = "Average"
@@ -227,7 +195,7 @@ Public Class RecordTests
         PostThree()
         Search("Artist", "contains", "n")
         ClickRow(0)
-        Toolbar(Main.tbbPost)
+        Toolbar(Main, Main.tbbPost)
         Dialogs.Answer(MsgBoxResult.Yes)
         Main.btnInput_Delete.PerformClick()
         Assert.Equal("Record deleted!", Dialogs.Last)
@@ -240,7 +208,7 @@ Public Class RecordTests
         PostThree()
         Search("Title", "equal", "Gamma")
         ClickRow(0)
-        Toolbar(Main.tbbPost)
+        Toolbar(Main, Main.tbbPost)
         Main.btnInput_Duplicate.PerformClick()
         Main.btnInput_Update.PerformClick()
         Assert.Equal("Record updated successfully!", Dialogs.Last)
@@ -253,7 +221,7 @@ Public Class RecordTests
 
     <Fact>
     Public Sub EditDeleteAndDuplicateNeedAShownRecord()
-        Toolbar(Main.tbbPost)
+        Toolbar(Main, Main.tbbPost)
         Main.btnInput_Edit.PerformClick()
         Assert.Equal("No record to edit.", Dialogs.Last)
         Main.btnInput_Delete.PerformClick()
@@ -269,7 +237,7 @@ Public Class RecordTests
             Image.Save(Picture, Drawing.Imaging.ImageFormat.Png)
         End Using
         File.WriteAllText("notes.txt", "not an image")
-        Toolbar(Main.tbbPost)
+        Toolbar(Main, Main.tbbPost)
         Main.btnInput_Insert.PerformClick()
         Main.tclDetails.SelectedTab = Main.tpgImage
         Dialogs.Answer(Path.GetFullPath("notes.txt"))
@@ -289,7 +257,7 @@ Public Class RecordTests
         Search("Title", "equal", "Pictured")
         ClickRow(0)
         Assert.NotNull(Main.pbxDetails_Image.Image)
-        Toolbar(Main.tbbPost)
+        Toolbar(Main, Main.tbbPost)
         Main.btnInput_Edit.PerformClick()
         Main.tclDetails.SelectedTab = Main.tpgImage
         Main.btnDetails_Clear.PerformClick()
@@ -299,7 +267,7 @@ Public Class RecordTests
 
     <Fact>
     Public Sub ExportWritesTheResultsOrTheShownRecord()
-        Toolbar(Main.tbbEnquire)
+        Toolbar(Main, Main.tbbEnquire)
         Main.btnEnquire_Export.PerformClick()
         Assert.Equal("No records to export.", Dialogs.Last)
         PostThree()
@@ -312,7 +280,7 @@ Public Class RecordTests
         Assert.StartsWith("Title,Artist,Producer,Album,Category,Rating,Type,Track No.,Play Time,", Lines(0))
         Assert.StartsWith("alpha,Band,Producer of alpha,Album of alpha,Rock,Poor,Mp3,3,2.25", Lines(1))
         ClickRow(2)
-        Toolbar(Main.tbbView)
+        Toolbar(Main, Main.tbbView)
         Dialogs.Answer(Path.GetFullPath("one.txt"))
         Main.btnView_Export.PerformClick()
         Lines = File.ReadAllLines("one.txt")
@@ -336,7 +304,7 @@ Public Class RecordTests
             New KeyValuePair(Of Object, Panel)(Main.MenuItem8, Main.pnlMaintenance)}
         For Each Click As KeyValuePair(Of Object, Panel) In Clicks
             If TypeOf Click.Key Is ToolBarButton Then
-                Toolbar(CType(Click.Key, ToolBarButton))
+                Toolbar(Main, CType(Click.Key, ToolBarButton))
             Else
                 CType(Click.Key, MenuItem).PerformClick()
             End If

@@ -41,4 +41,41 @@ Public Module TestProgram
         End Using
         Return Table
     End Function
+
+    Public Sub Toolbar(ByVal Main As frmMain, ByVal Button As ToolBarButton)
+        Main.tbrMain_ButtonClick(Main.tbrMain, New ToolBarButtonClickEventArgs(Button))
+    End Sub
+
+    ''' <summary>Postings, Insert, the details, Update.</summary>
+    Public Sub Post(ByVal Main As frmMain, ByVal Title As String, ByVal Artist As String, ByVal Category As String, ByVal Rating As String, ByVal Type As String, ByVal PlayTime As String, ByVal Released As String)
+        Toolbar(Main, Main.tbbPost)
+        Main.btnInput_Insert.PerformClick()
+        Main.txtDetails_Title.Text = Title
+        Main.txtDetails_Artist.Text = Artist
+        Main.txtDetails_Producer.Text = "Producer of " & Title
+        Main.txtDetails_Album.Text = "Album of " & Title
+        Main.cboDetails_Category.SelectedItem = Category
+        Main.cboDetails_Rate.SelectedItem = Rating
+        Main.cboDetails_Type.SelectedItem = Type
+        Main.txtDetails_TrackNo.Text = "3"
+        Main.txtDetails_PlayTime.Text = PlayTime
+        Main.txtDetails_Released.Text = Released
+        Main.txtDetails_Studio.Text = "Abbey"
+        Main.txtDetails_Lyrics.Text = "Lyricist"
+        Main.txtDetails_Music.Text = "Composer"
+        Main.txtDetails_Search.Text = "key"
+        Main.txtDetails_Remarks.Text = "fine"
+        Main.btnInput_Update.PerformClick()
+    End Sub
 End Module
+
+''' <summary>A test that starts the program in a new empty folder, and closes it after.</summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected Main As frmMain = Start()
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        Main.Close()
+    End Sub
+End Class
