@@ -172,12 +172,17 @@ Public Class RecordTests
         Assert.Equal("Beta", Main.txtDetails_Title.Text)
     End Sub
 
-    <Fact>
-    Public Sub EditChangesTheShownRecord()
+    ''' <summary>Three records posted, a search, a click on its first row, then Postings.</summary>
+    Private Sub ShowInPostings(ByVal Field As String, ByVal Operation As String, ByVal Text As String)
         PostThree()
-        Search("Title", "equal", "Beta")
+        Search(Field, Operation, Text)
         ClickRow(0)
         Toolbar(Main, Main.tbbPost)
+    End Sub
+
+    <Fact>
+    Public Sub EditChangesTheShownRecord()
+        ShowInPostings("Title", "equal", "Beta")
         Main.btnInput_Edit.PerformClick()
         Main.txtDetails_Title.Text = "Beta 2"
         Main.cboDetails_Rate.SelectedItem = "Average"
@@ -192,10 +197,7 @@ Public Class RecordTests
 
     <Fact>
     Public Sub DeleteRemovesTheRecordFromTheDatabaseAndTheGrid()
-        PostThree()
-        Search("Artist", "contains", "n")
-        ClickRow(0)
-        Toolbar(Main, Main.tbbPost)
+        ShowInPostings("Artist", "contains", "n")
         Dialogs.Answer(MsgBoxResult.Yes)
         Main.btnInput_Delete.PerformClick()
         Assert.Equal("Record deleted!", Dialogs.Last)
@@ -205,10 +207,7 @@ Public Class RecordTests
 
     <Fact>
     Public Sub DuplicateStoresASecondRecordWithTheSameDetails()
-        PostThree()
-        Search("Title", "equal", "Gamma")
-        ClickRow(0)
-        Toolbar(Main, Main.tbbPost)
+        ShowInPostings("Title", "equal", "Gamma")
         Main.btnInput_Duplicate.PerformClick()
         Main.btnInput_Update.PerformClick()
         Assert.Equal("Record updated successfully!", Dialogs.Last)
