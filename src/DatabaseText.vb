@@ -415,12 +415,13 @@ Module DatabaseText
             ShowWaitCursor(True)
             Do While objReader.Peek() >= 0 And ImportFlag
                 ' lineCount includes the line being processed, so the handlers below report the
-                ' number of the line that failed. It also counts the empty line that ends the
-                ' loop.
+                ' number of the line that failed. The empty line that ends the loop is taken
+                ' off again, so the count is that of the lines read.
                 lineCount = lineCount + 1
                 lineTxt = objReader.ReadLine
                 If lineTxt = "" Then
                     ImportFlag = False
+                    lineCount = lineCount - 1
                 Else
                     ' With a separator appended, the last field is followed by a separator like
                     ' every other field.
@@ -886,8 +887,8 @@ Module DatabaseText
     End Function
     ''' <summary>
     ''' Deletes the record from the database and, when MyRowIndex is 0 or more, the row at that
-    ''' index in dtRecords, so the index must point to the same record. An id that matches nothing
-    ''' still reports success.
+    ''' index in dtRecords' default view, the order the grid shows, so the index must point to the
+    ''' same record. An id that matches nothing still reports success.
     ''' </summary>
     Public Function pDBDeleteRecord(ByVal MyRecordId As Integer, ByVal MyRowIndex As Integer) As Boolean
         Dim MyRow As DataRow
@@ -900,7 +901,7 @@ Module DatabaseText
             mycn.Open()
             cmd.ExecuteNonQuery()
             If MyRowIndex > -1 Then
-                MyRow = dtRecords.Rows.Item(MyRowIndex)
+                MyRow = dtRecords.DefaultView(MyRowIndex).Row
                 dtRecords.Rows.Remove(MyRow)
             End If
             MsgBox("Record deleted!", MsgBoxStyle.OKOnly, gvMsgHeader)

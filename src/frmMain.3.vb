@@ -508,10 +508,14 @@ Partial Public Class frmMain
 
     Private Sub txtMaint_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaint.LostFocus
 
-        ' Validation is skipped when Cancel holds focus, so the user can always back out. A failed
-        ' check puts focus back in the text box.
-        If gvInputMode <> "Browse" And txtMaint.Text <> "" And btnMaint_Cancel.Focused = False Then
+        ' Validation is skipped when focus goes to Cancel, so the user can always back out: Cancel is
+        ' already the form's active control, though not yet focused. A failed check puts focus
+        ' back in the text box, and the control clicked lets go of the mouse once its click is
+        ' handled, since the message box took the button's release and later clicks would go to it.
+        If gvInputMode <> "Browse" And txtMaint.Text <> "" And Me.ActiveControl IsNot btnMaint_Cancel Then
             If fCheckRecord(gvInputTable, gvInputIdField, txtMaint.Text, gvInputTextField, gvCurrentId) = False Then
+                Dim Clicked As Control = Me.ActiveControl
+                Me.BeginInvoke(New MethodInvoker(Sub() Clicked.Capture = False))
                 txtMaint.Focus()
             End If
         End If

@@ -60,7 +60,7 @@ Partial Public Class frmMain
 
         dsMusic.Clear()
         cboEnquire_Type.SelectedIndex = 0
-        lblSearch_Found.Text = ""
+        lblSearch_Found.Text = "0"
 
         ' define fields to be search on
         MyFields = "R.i" & cboSearch_Fields1.Text
@@ -331,6 +331,7 @@ Partial Public Class frmMain
         End If
 
         If pDBDeleteRecord(gvRecordId, mydgdrow) = True Then
+            lblSearch_Found.Text = CStr(dtRecords.DefaultView.Count)
             SetBrowse()
         End If
     End Sub

@@ -23,7 +23,7 @@ Public Class ImportTests
 
     <Fact>
     Public Sub ImportAddsARecordForEachLineWithItsLookups()
-        OpenImport(New String() {"Song;Singer;jazz;Excellent;Vinyl 33;7;3.5;1999", "Other;Band;Unknown;Good;CD;2;4;2001"}, ";")
+        OpenImport(New String() {"Song;Singer;jazz;Excellent;Vinyl 33;7;3.5;1999", "Other;Band;Unknown;Good;CD;2;4;2001", "", "After;the;empty;line;CD;1;1;1"}, ";")
         Dim Fields = {Import.cbxInOut_Artist, Import.cbxInOut_Category, Import.cbxInOut_Rate, Import.cbxInOut_Type, Import.cbxInOut_TrackNo, Import.cbxInOut_PlayTime, Import.cbxInOut_Released}
         For Each Box As CheckBox In Fields
             Box.Checked = True

@@ -195,6 +195,14 @@ Public Class RecordTests
         Assert.Equal("Singer", Rows.Rows(0)("iArtist"))
     End Sub
 
+    ''' <summary>A click on the header of the grid's first column, Title.</summary>
+    Private Sub ClickTitleHeader()
+        Toolbar(Main, Main.tbbEnquire)
+        Dim Cell As Drawing.Rectangle = Main.dgdEnquire.GetCellBounds(0, 0)
+        Dim Down As New MouseEventArgs(MouseButtons.Left, 1, Cell.Left + 5, Cell.Top - 5, 0)
+        GetType(DataGrid).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main.dgdEnquire, New Object() {Down})
+    End Sub
+
     <Fact>
     Public Sub DeleteRemovesTheRecordFromTheDatabaseAndTheGrid()
         ShowInPostings("Artist", "contains", "n")
@@ -203,6 +211,38 @@ Public Class RecordTests
         Assert.Equal("Record deleted!", Dialogs.Last)
         Assert.Equal(0, Query("Select * from tRecords Where iTitle = 'alpha'").Rows.Count)
         Assert.Equal("Beta,Gamma", GridTitles())
+        ' Listed by rating, Gamma then Beta, and sorted by a click on the Title header.
+        Search("Artist", "contains", "n", "Rating")
+        ClickTitleHeader()
+        ClickRow(0)
+        Assert.Equal("Beta", Main.txtDetails_Title.Text)
+        Toolbar(Main, Main.tbbPost)
+        Dialogs.Answer(MsgBoxResult.Yes)
+        Main.btnInput_Delete.PerformClick()
+        Assert.Equal(0, Query("Select * from tRecords Where iTitle = 'Beta'").Rows.Count)
+        Assert.Equal("Gamma", GridTitles())
+    End Sub
+
+    <Fact>
+    Public Sub ViewMovesOnlyThroughTheRecordsFound()
+        Search("Artist", "equal", "Nobody")
+        Assert.Equal("0", Main.lblSearch_Found.Text)
+        Toolbar(Main, Main.tbbView)
+        Main.btnView_Start.PerformClick()
+        Main.btnView_End.PerformClick()
+        Main.btnView_Next.PerformClick()
+        Assert.Equal("", Main.txtDetails_Title.Text)
+        PostThree()
+        Search("Artist", "contains", "n")
+        ClickRow(2)
+        Toolbar(Main, Main.tbbPost)
+        Dialogs.Answer(MsgBoxResult.Yes)
+        Main.btnInput_Delete.PerformClick()
+        Assert.Equal("2", Main.lblSearch_Found.Text)
+        Toolbar(Main, Main.tbbView)
+        Main.btnView_Start.PerformClick()
+        Main.btnView_End.PerformClick()
+        Assert.Equal("Beta", Main.txtDetails_Title.Text)
     End Sub
 
     <Fact>
