@@ -172,11 +172,13 @@ Public Class RecordTests
         Assert.Equal("Beta", Main.txtDetails_Title.Text)
     End Sub
 
-    ''' <summary>Three records posted, a search, a click on its first row, then Postings.</summary>
-    Private Sub ShowInPostings(ByVal Field As String, ByVal Operation As String, ByVal Text As String)
+    ''' <summary>
+    ''' Three records posted, a search, a click on its row Row (the first by default), then Postings.
+    ''' </summary>
+    Private Sub ShowInPostings(ByVal Field As String, ByVal Operation As String, ByVal Text As String, Optional ByVal Row As Integer = 0)
         PostThree()
         Search(Field, Operation, Text)
-        ClickRow(0)
+        ClickRow(Row)
         Toolbar(Main, Main.tbbPost)
     End Sub
 
@@ -232,10 +234,7 @@ Public Class RecordTests
         Main.btnView_End.PerformClick()
         Main.btnView_Next.PerformClick()
         Assert.Equal("", Main.txtDetails_Title.Text)
-        PostThree()
-        Search("Artist", "contains", "n")
-        ClickRow(2)
-        Toolbar(Main, Main.tbbPost)
+        ShowInPostings("Artist", "contains", "n", 2)
         Dialogs.Answer(MsgBoxResult.Yes)
         Main.btnInput_Delete.PerformClick()
         Assert.Equal("2", Main.lblSearch_Found.Text)
