@@ -35,7 +35,7 @@ Module DatabaseText
     Public Sub pLoadDbStats(ByRef MySize As Label, ByRef MyRecords As Label, ByRef MyText As TextBox)
         Dim MyFile As New System.IO.FileInfo(gvCurrentDatabase)
 
-        MySize.Text = CInt(MyFile.Length / 1026) & "K"
+        MySize.Text = CInt(MyFile.Length / 1024) & "K"
         MyText.Text = gvCurrentDatabase
         Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
         Dim cmd As SqlCeCommand = mycn.CreateCommand()
@@ -409,8 +409,9 @@ Module DatabaseText
             mycn.Open()
 
         End If
+        Dim objReader As System.IO.StreamReader = Nothing
         Try
-            Dim objReader As New System.IO.StreamReader(iPath)
+            objReader = New System.IO.StreamReader(iPath)
             ImportFlag = True
             ShowWaitCursor(True)
             Do While objReader.Peek() >= 0 And ImportFlag
@@ -611,7 +612,9 @@ Module DatabaseText
             ShowWaitCursor(False)
             MsgBox("An error has been encountered." & vbCr & " Check format, sequence and number of fields. " & vbCr & " Line No:" & lineCount, MsgBoxStyle.OKOnly, gvMsgHeader)
         Finally
-            ' The connection was opened only for a real import.
+            ' The file is let go when a line fails as well. The connection was opened only for a
+            ' real import.
+            If objReader IsNot Nothing Then objReader.Close()
             If iTestFlag = False Then mycn.Close()
         End Try
     End Sub
@@ -775,8 +778,10 @@ Module DatabaseText
             MsgBox(MyMsg, MsgBoxStyle.OKOnly, gvMsgHeader)
             Return True
         Catch ex As SqlCeException
+            ShowWaitCursor(False)
             Return False
         Catch ex As Exception
+            ShowWaitCursor(False)
             Return False
         Finally
             en.Dispose()

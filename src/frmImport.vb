@@ -27,10 +27,8 @@ Partial Public Class frmImport
         Dim ofdInOut As OpenFileDialog = New OpenFileDialog
         ofdInOut.Filter = "(*.txt)|*.txt"
         ofdInOut.InitialDirectory = "c:\"
-        ofdInOut.ShowDialog()
-        ' A cancelled dialog leaves FileName empty, which clears any earlier path, so the next
-        ' Import or Test stops at the empty-path check.
-        txtInOut_Path.Text = ofdInOut.FileName
+        ' A cancelled dialog keeps any earlier path.
+        If ofdInOut.ShowDialog() = DialogResult.OK Then txtInOut_Path.Text = ofdInOut.FileName
 
     End Sub
 

@@ -442,6 +442,7 @@ Partial Public Class frmMain
     Public Sub MaintButtonBrowse()
         btnMaint_Insert.Enabled = True
         btnMaint_Edit.Enabled = True
+        btn_Maint_Delete.Enabled = True
         btnMaint_Update.Enabled = False
         btnMaint_Cancel.Enabled = False
         txtMaint.Text = ""
@@ -459,6 +460,7 @@ Partial Public Class frmMain
     Public Sub MaintButtonUpdate()
         btnMaint_Insert.Enabled = False
         btnMaint_Edit.Enabled = False
+        btn_Maint_Delete.Enabled = False
         btnMaint_Update.Enabled = True
         btnMaint_Cancel.Enabled = True
         txtMaint.ReadOnly = False
@@ -594,6 +596,7 @@ Partial Public Class frmMain
                     pLoadDBMaintenance("tType", cboDetails_Type)
             End Select
 
+            gvInputMode = "Browse"
             Call MaintButtonBrowse()
         End If
 

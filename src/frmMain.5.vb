@@ -127,12 +127,15 @@ Partial Public Class frmMain
             txtDetails_Path.Text = Ofs1.FileName
             SetImage(txtDetails_Path.Text)
         End If
+        Ofs1.Dispose()
     End Sub
 
     Private Sub SetImage(ByVal FileToDisplay As String)
         Try
             'Error may occur if invalid file type is selected.
             Dim bmImage As New Bitmap(FileToDisplay)
+            ' The picture shown before is let go.
+            If Not (pbxDetails_Image.Image Is Nothing) Then pbxDetails_Image.Image.Dispose()
             pbxDetails_Image.Image = bmImage
         Catch NoImage As Exception
             ' A file that Bitmap cannot load drops the previous picture and blanks the path, so

@@ -18,7 +18,7 @@ Public Class DatabaseOptionsTests
         Post(Main, "Song", "Singer", "Rock", "Good", "CD", "3", "1999")
         Dim Options As frmDB = OpenOptions()
         Assert.Equal(gvCurrentDatabase, Options.txtDb_Current.Text)
-        Assert.Equal(CInt(New FileInfo(gvCurrentDatabase).Length / 1026) & "K", Options.lblDB_Size.Text)
+        Assert.Equal(CInt(New FileInfo(gvCurrentDatabase).Length / 1024) & "K", Options.lblDB_Size.Text)
         Assert.Equal("1", Options.lblDB_Records.Text)
         Options.Close()
     End Sub

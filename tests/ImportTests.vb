@@ -62,6 +62,8 @@ Public Class ImportTests
         Assert.EndsWith("Line No:2", Dialogs.Last)
         Assert.Equal("Song", Query("Select iTitle from tRecords").Rows.Cast(Of DataRow)().Single()(0))
         Assert.Equal("Studio A", Query("Select iStudio from tRecords").Rows(0)(0))
+        ' The file is let go, so it can be opened again for writing.
+        File.Open("import.txt", FileMode.Open, FileAccess.Write, FileShare.None).Close()
     End Sub
 
     <Fact>

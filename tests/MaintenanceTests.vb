@@ -28,6 +28,11 @@ Public Class MaintenanceTests
         Assert.Equal("Record updated!", Dialogs.Last)
         Assert.Contains("Cassette", Listed())
         Assert.Contains("Cassette", Main.cboDetails_Type.Items.Cast(Of String)())
+        ' Update goes back to browsing, where leaving the text box checks nothing.
+        Main.lbxMaint.SelectedItem = "Cassette"
+        Main.txtMaint.Focus()
+        Main.lbxMaint.Focus()
+        Assert.Equal("Record updated!", Dialogs.Last)
     End Sub
 
     <Fact>
@@ -65,6 +70,12 @@ Public Class MaintenanceTests
         Main.btn_Maint_Delete.PerformClick()
         Assert.Equal("Record cannot be deleted as it is being used.", Dialogs.Last)
         Assert.Contains("Rock", Listed())
+        ' While a new description is typed, Delete cannot remove the one chosen before.
+        Choose("Category", "Jazz")
+        Main.btnMaint_Insert.PerformClick()
+        Main.txtMaint.Text = "Blues"
+        Click(Main.btn_Maint_Delete)
+        Assert.Equal(1, Query("Select * from tCategory Where iDescription = 'Jazz'").Rows.Count)
     End Sub
 
     <Fact>
