@@ -73,12 +73,12 @@ Module DatabaseText
             MsgBox(ex.Message, MsgBoxStyle.OKOnly, gvMsgHeader)
         End Try
     End Sub
-    Public Function pLoadRdStats(ByVal MySQL As Integer) As String
+    Public Function pLoadRdStats(ByVal MyStatistic As Integer) As String
         Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
         Dim cmd As SqlCeCommand = mycn.CreateCommand()
         ' Selector values 1 to 4 choose the statistic; any other value leaves the command without
         ' text.
-        Select Case MySQL
+        Select Case MyStatistic
             Case 1
                 cmd.CommandText = "Select Max(iPlay_Time) from trecords"
             Case 2
@@ -631,17 +631,17 @@ Module DatabaseText
         Return MyPieces(MyPiece - 1)
     End Function
     ''' <summary>
-    ''' Returns False when the value in column MyWorkLoss is already used by another row of
+    ''' Returns False when the value in column MyKeyField is already used by another row of
     ''' MyTableName. Table and column names are put into the SQL text, so they must come from the
     ''' code. A Nothing value is matched as an empty string.
     ''' </summary>
-    Public Function fCheckRecord(ByVal MyTableName As String, ByVal MyField As String, ByVal MyWorkLossValue As String, ByVal MyWorkLoss As String, ByVal MyRecordId As Integer) As Boolean
+    Public Function fCheckRecord(ByVal MyTableName As String, ByVal MyField As String, ByVal MyKeyValue As String, ByVal MyKeyField As String, ByVal MyRecordId As Integer) As Boolean
         Dim iholder As Integer
         Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
         Dim cmd As SqlCeCommand = mycn.CreateCommand()
 
-        cmd.CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyWorkLoss & "=?"
-        cmd.Parameters.Add(New SqlCeParameter("iWorkLossValue", If(MyWorkLossValue, "")))
+        cmd.CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyKeyField & "=?"
+        cmd.Parameters.Add(New SqlCeParameter("iKeyValue", If(MyKeyValue, "")))
         Try
             mycn.Open()
             ' No match gives Nothing, which CInt turns into 0.
@@ -669,15 +669,15 @@ Module DatabaseText
         End Try
     End Function
     ''' <summary>
-    ''' Returns the id of the first row whose MyWorkLoss equals the value, or 0 when none matches or
+    ''' Returns the id of the first row whose MyKeyField equals the value, or 0 when none matches or
     ''' the query fails.
     ''' </summary>
-    Public Function fRetrieveId(ByVal MyTableName As String, ByVal MyField As String, ByVal MyWorkLossValue As String, ByVal MyWorkLoss As String) As Integer
+    Public Function fRetrieveId(ByVal MyTableName As String, ByVal MyField As String, ByVal MyKeyValue As String, ByVal MyKeyField As String) As Integer
         Dim iholder As Integer
         Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
         Dim cmd As SqlCeCommand = mycn.CreateCommand()
-        cmd.CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyWorkLoss & "=?"
-        cmd.Parameters.Add(New SqlCeParameter("iWorkLossValue", If(MyWorkLossValue, "")))
+        cmd.CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyKeyField & "=?"
+        cmd.Parameters.Add(New SqlCeParameter("iKeyValue", If(MyKeyValue, "")))
         Try
             mycn.Open()
             iholder = CInt(cmd.ExecuteScalar())
@@ -693,22 +693,22 @@ Module DatabaseText
         End Try
     End Function
     ''' <summary>
-    ''' "Insert" adds a row; any other MyInputType updates the rows where MyWorkLoss equals
-    ''' MyWorkLossValue. Placeholders are positional: the new value comes first and the key second,
+    ''' "Insert" adds a row; any other MyInputType updates the rows where MyKeyField equals
+    ''' MyKeyValue. Placeholders are positional: the new value comes first and the key second,
     ''' matching the Set and Where order.
     ''' </summary>
-    Public Sub pUpdateDbMaintenance(ByVal MyInputType As String, ByVal MyTableName As String, ByVal MyField As String, ByVal MyFieldValue As String, ByVal MyWorkLossValue As String, ByVal MyWorkLoss As String)
+    Public Sub pUpdateDbMaintenance(ByVal MyInputType As String, ByVal MyTableName As String, ByVal MyField As String, ByVal MyFieldValue As String, ByVal MyKeyValue As String, ByVal MyKeyField As String)
         Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
         Dim cmd As SqlCeCommand = mycn.CreateCommand()
 
         If MyInputType = "Insert" Then
             cmd.CommandText = "Insert into " & MyTableName & " ( " & MyField & " ) Values ( ?)"
         Else
-            cmd.CommandText = "Update " & MyTableName & " Set " & MyField & "=? Where " & MyWorkLoss & "=?"
+            cmd.CommandText = "Update " & MyTableName & " Set " & MyField & "=? Where " & MyKeyField & "=?"
         End If
         cmd.Parameters.Add(New SqlCeParameter("iFieldValue", If(MyFieldValue, "")))
         If MyInputType <> "Insert" Then
-            cmd.Parameters.Add(New SqlCeParameter("iWorkLossValue", If(MyWorkLossValue, "")))
+            cmd.Parameters.Add(New SqlCeParameter("iKeyValue", If(MyKeyValue, "")))
         End If
         Try
             mycn.Open()

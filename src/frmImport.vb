@@ -12,7 +12,7 @@ Partial Public Class frmImport
         Me.InitializeComponent()
     End Sub
 
-    Private Sub frmSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmImport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Act_Click compares this caption with "Import", so changing the text here silently stops
         ' the import branch from running.

@@ -1,9 +1,9 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents mitPost As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents mitDatabase As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
     Friend WithEvents cboEnquire_Type As System.Windows.Forms.ComboBox
     Friend WithEvents tclDetails As System.Windows.Forms.TabControl
@@ -36,7 +36,7 @@ Partial Public Class frmMain
     Friend WithEvents btnMaint_Edit As System.Windows.Forms.Button
     Friend WithEvents btnMaint_Update As System.Windows.Forms.Button
     Friend WithEvents btnMaint_Cancel As System.Windows.Forms.Button
-    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents mitMaint As System.Windows.Forms.MenuItem
     Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
     Friend WithEvents tbbMaint As System.Windows.Forms.ToolBarButton
     Friend WithEvents Label17 As System.Windows.Forms.Label

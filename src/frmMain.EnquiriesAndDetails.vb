@@ -28,7 +28,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnEnquire_Type_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnquire_Type.Click
-        Dim Return_a As String
+        Dim Statistic As String
         Dim tmpSelect As String, tmpFilter As String
 
         ' Index 0 runs no lookup. Only indexes 1 to 4 have filters below.
@@ -37,21 +37,21 @@ Partial Public Class frmMain
             ' new results.
             dsMusic.Clear()
             ClearSearch()
-            Return_a = DatabaseText.pLoadRdStats(cboEnquire_Type.SelectedIndex)
-            If Return_a <> "" Then
+            Statistic = DatabaseText.pLoadRdStats(cboEnquire_Type.SelectedIndex)
+            If Statistic <> "" Then
                 Select Case cboEnquire_Type.SelectedIndex
                     Case 1
-                        ' Return_a is appended unquoted, so it must be a numeric literal. For
+                        ' Statistic is appended unquoted, so it must be a numeric literal. For
                         ' example, case 3 with "1994" gives " and R.iYear_Released=1994".
-                        tmpFilter = " and R.iPlay_Time=" & Return_a
+                        tmpFilter = " and R.iPlay_Time=" & Statistic
                     Case 2
-                        tmpFilter = " and R.iPlay_Time=" & Return_a
+                        tmpFilter = " and R.iPlay_Time=" & Statistic
                     Case 3
-                        tmpFilter = " and R.iYear_Released=" & Return_a
+                        tmpFilter = " and R.iYear_Released=" & Statistic
                     Case 4
                         ' Case 4 lists every record whose id is greater than the returned value,
                         ' not just one record.
-                        tmpFilter = " and R.iRecordId>" & Return_a
+                        tmpFilter = " and R.iRecordId>" & Statistic
                 End Select
                 tmpSelect = "Select R.*,T.iDescription iTypeDescription,C.iDescription iCategoryDescription,X.iDescription iRateDescription From tRecords R,tType T,tCategory C,tRate X Where T.iTypeId=R.iTypeid and C.iCategoryId=R.iCategoryid and  X.iRateId=R.iRateid" & tmpFilter
                 Cursor.ShowWaitCursor(True)
@@ -100,7 +100,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub ButtonView_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView_Export.Click
+    Private Sub btnView_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnView_Export.Click
         Try
             If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "" Then
                 DatabaseText.gpDbExport(CInt(dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 17)))
@@ -114,20 +114,20 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnDetails_Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDetails_Browse.Click
-        Dim Ofs1 As New OpenFileDialog
+        Dim ofdImage As New OpenFileDialog
 
-        Ofs1.Filter = "(*.gif)|*.gif|(*.jpg)|*.jpg|(*.bmp)|*.bmp|All files (*.*)|*.*"
-        Ofs1.InitialDirectory = ""
+        ofdImage.Filter = "(*.gif)|*.gif|(*.jpg)|*.jpg|(*.bmp)|*.bmp|All files (*.*)|*.*"
+        ofdImage.InitialDirectory = ""
 
         ' The dialog result is not checked. An empty FileName is what stops the path and picture
         ' being replaced.
-        Ofs1.ShowDialog()
+        ofdImage.ShowDialog()
 
-        If Ofs1.FileName <> "" Then
-            txtDetails_Path.Text = Ofs1.FileName
+        If ofdImage.FileName <> "" Then
+            txtDetails_Path.Text = ofdImage.FileName
             SetImage(txtDetails_Path.Text)
         End If
-        Ofs1.Dispose()
+        ofdImage.Dispose()
     End Sub
 
     Private Sub SetImage(ByVal FileToDisplay As String)

@@ -45,7 +45,7 @@ Partial Public Class frmMain
         Dim dgImage As DataGridTextBoxColumn
         Dim dgPlaying_Time As DataGridTextBoxColumn
         Dim dgRecord As Windows.Forms.DataGridTextBoxColumn
-        Dim tsENT As DataGridTableStyle                                                     'NEW the table style can be changed to suite the desired purpose.
+        Dim tsRecords As DataGridTableStyle                                                 'NEW the table style can be changed to suite the desired purpose.
         Dim devC As Date                                                                    'NEW Show the file creation date on device.
         Dim demo As Short                                                                   'NEW Show the demo setting.
         Dim output As String                                                                'NEW Show how much time left for the demo
@@ -96,90 +96,90 @@ Partial Public Class frmMain
         '*        SET GRID F="Output"    *'
         '*********************************'
 
-        tsENT = New DataGridTableStyle                                                      'NEW Table style to be used when displaying the search results.
+        tsRecords = New DataGridTableStyle                                                  'NEW Table style to be used when displaying the search results.
         ' The grid applies this style only when MappingName equals the TableName of the bound
         ' table. Each column's MappingName must likewise equal a column name, or that column is
         ' not shown.
-        tsENT.MappingName = "tRecords"
+        tsRecords.MappingName = "tRecords"
 
         dgName = New DataGridTextBoxColumn()
         dgName.MappingName = "iTitle"
         dgName.HeaderText = "Title"
         dgName.Width = 200
         ' Columns appear in the grid in the order they are added to the style.
-        tsENT.GridColumnStyles.Add(dgName)
+        tsRecords.GridColumnStyles.Add(dgName)
 
         dgArtist = New DataGridTextBoxColumn()
         dgArtist.MappingName = "iArtist"
         dgArtist.HeaderText = "Artist"
         dgArtist.Width = 100
-        tsENT.GridColumnStyles.Add(dgArtist)
+        tsRecords.GridColumnStyles.Add(dgArtist)
 
         dgProducer = New DataGridTextBoxColumn()
         dgProducer.MappingName = "iProducer"
         dgProducer.HeaderText = "Producer"
         dgProducer.Width = 100
-        tsENT.GridColumnStyles.Add(dgProducer)
+        tsRecords.GridColumnStyles.Add(dgProducer)
 
         dgAlbum_Title = New DataGridTextBoxColumn()
         dgAlbum_Title.MappingName = "iAlbum"
         dgAlbum_Title.HeaderText = "Album_Title"
         dgAlbum_Title.Width = 100
-        tsENT.GridColumnStyles.Add(dgAlbum_Title)
+        tsRecords.GridColumnStyles.Add(dgAlbum_Title)
 
         dgCategoryDescription = New DataGridTextBoxColumn()
         dgCategoryDescription.MappingName = "iCategoryDescription"
         dgCategoryDescription.HeaderText = "Category"
         dgCategoryDescription.Width = 100
-        tsENT.GridColumnStyles.Add(dgCategoryDescription)
+        tsRecords.GridColumnStyles.Add(dgCategoryDescription)
 
         dgRateDescription = New DataGridTextBoxColumn()
         dgRateDescription.MappingName = "iRateDescription"
         dgRateDescription.HeaderText = "Rate"
         dgRateDescription.Width = 100
-        tsENT.GridColumnStyles.Add(dgRateDescription)
+        tsRecords.GridColumnStyles.Add(dgRateDescription)
 
         dgTypeDescription = New DataGridTextBoxColumn()
         dgTypeDescription.MappingName = "iTypeDescription"
         dgTypeDescription.HeaderText = "Type"
         dgTypeDescription.Width = 100
-        tsENT.GridColumnStyles.Add(dgTypeDescription)
+        tsRecords.GridColumnStyles.Add(dgTypeDescription)
 
         dgTrack_Number = New DataGridTextBoxColumn()
         dgTrack_Number.MappingName = "iTrack_Number"
         dgTrack_Number.HeaderText = "Track No."
         dgTrack_Number.Width = 75
-        tsENT.GridColumnStyles.Add(dgTrack_Number)
+        tsRecords.GridColumnStyles.Add(dgTrack_Number)
 
         dgPlay_Time = New DataGridTextBoxColumn()
         dgPlay_Time.MappingName = "iPlay_Time"
         dgPlay_Time.HeaderText = "Play Time"
         dgPlay_Time.Width = 100
-        tsENT.GridColumnStyles.Add(dgPlay_Time)
+        tsRecords.GridColumnStyles.Add(dgPlay_Time)
 
         dgYear_Released = New DataGridTextBoxColumn()
         dgYear_Released.MappingName = "iYear_Released"
         dgYear_Released.HeaderText = "Year Released"
         dgYear_Released.Width = 100
-        tsENT.GridColumnStyles.Add(dgYear_Released)
+        tsRecords.GridColumnStyles.Add(dgYear_Released)
 
         dgStudio = New DataGridTextBoxColumn()
         dgStudio.MappingName = "iStudio"
         dgStudio.HeaderText = "Studio"
         dgStudio.Width = 100
-        tsENT.GridColumnStyles.Add(dgStudio)
+        tsRecords.GridColumnStyles.Add(dgStudio)
 
         dgLyrics_by = New DataGridTextBoxColumn()
         dgLyrics_by.MappingName = "iLyrics_by"
         dgLyrics_by.HeaderText = "Lyrics by"
         dgLyrics_by.Width = 100
-        tsENT.GridColumnStyles.Add(dgLyrics_by)
+        tsRecords.GridColumnStyles.Add(dgLyrics_by)
 
         dgMusic_by = New DataGridTextBoxColumn()
         dgMusic_by.MappingName = "iMusic_by"
         dgMusic_by.HeaderText = "Music by"
         dgMusic_by.Width = 100
-        tsENT.GridColumnStyles.Add(dgMusic_by)
+        tsRecords.GridColumnStyles.Add(dgMusic_by)
 
         dgPlaying_Time = New DataGridTextBoxColumn()
         dgPlaying_Time.MappingName = "iPlaying_Time"
@@ -187,34 +187,34 @@ Partial Public Class frmMain
         ' the two.
         dgPlaying_Time.HeaderText = "Play Time"
         dgPlaying_Time.Width = 100
-        tsENT.GridColumnStyles.Add(dgPlaying_Time)
+        tsRecords.GridColumnStyles.Add(dgPlaying_Time)
 
         dgSearch = New DataGridTextBoxColumn()
         dgSearch.MappingName = "iSearch"
         dgSearch.HeaderText = "Search"
         dgSearch.Width = 100
-        tsENT.GridColumnStyles.Add(dgSearch)
+        tsRecords.GridColumnStyles.Add(dgSearch)
 
         dgRemarks = New DataGridTextBoxColumn()
         dgRemarks.MappingName = "iRemarks"
         dgRemarks.HeaderText = "Remarks"
         dgRemarks.Width = 200
-        tsENT.GridColumnStyles.Add(dgRemarks)
+        tsRecords.GridColumnStyles.Add(dgRemarks)
 
         dgImage = New DataGridTextBoxColumn()
         dgImage.MappingName = "iImage"
         dgImage.HeaderText = "Image"
         dgImage.Width = 200
-        tsENT.GridColumnStyles.Add(dgImage)
+        tsRecords.GridColumnStyles.Add(dgImage)
 
         dgRecord = New Windows.Forms.DataGridTextBoxColumn()
         dgRecord.MappingName = "iRecordId"
         dgRecord.HeaderText = "Record"
         dgRecord.Width = 50
-        tsENT.GridColumnStyles.Add(dgRecord)
+        tsRecords.GridColumnStyles.Add(dgRecord)
 
         ' The style is added before DataSource is set, so the grid uses it from the first display.
-        dgdEnquire.TableStyles.Add(tsENT)
+        dgdEnquire.TableStyles.Add(tsRecords)
 
         ' The manager comes from the same dtRecords object the grid binds to, so its Position
         ' follows the grid's current row.
@@ -393,34 +393,34 @@ Partial Public Class frmMain
         Me.ShowPanel(pnlEnquire)
     End Sub
 
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+    Private Sub mitPost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitPost.Click
         Call EnqButtonBrowse()
         gvInputMode = "Browse"
 
         Me.ShowPanel(pnlPost)
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub mitAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitAbout.Click
         Me.ShowPanel(pnlAbout)
     End Sub
 
     ''' <summary>
     ''' Show is non-modal, so this handler returns while frmDB stays open.
     ''' </summary>
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+    Private Sub mitDatabase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitDatabase.Click
 
         Call ClearSearch()
 
-        Dim frmResTest As New frmDB
+        Dim frmOptions As New frmDB
 
-        frmResTest.Show()
+        frmOptions.Show()
     End Sub
 
     ''' <summary>
     ''' Unlike the toolbar's Setup button, this does not clear entry details when the input mode is
     ''' not Browse.
     ''' </summary>
-    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+    Private Sub mitMaint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitMaint.Click
         cboMaint.SelectedIndex = 0
         gvInputMode = "Browse"
         Call MaintButtonBrowse()
@@ -431,9 +431,9 @@ Partial Public Class frmMain
     Private Sub mitImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mitImport.Click
         Call ClearSearch()
 
-        Dim frmResTest As New frmImport
+        Dim frmImportFile As New frmImport
 
-        frmResTest.Show()
+        frmImportFile.Show()
     End Sub
 
     ''' <summary>

@@ -58,7 +58,7 @@ Partial Public Class frmMain
     Friend WithEvents cboSearch_Type3 As System.Windows.Forms.ComboBox
     Friend WithEvents txtSearch_Text3 As System.Windows.Forms.TextBox
     Friend WithEvents btnSearch_Search As System.Windows.Forms.Button
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mitAbout As System.Windows.Forms.MenuItem
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents lblSearch_Found As System.Windows.Forms.Label
     Friend WithEvents pnlView As System.Windows.Forms.Panel

@@ -5,7 +5,7 @@ Public Class DatabaseOptionsTests
 
     ''' <summary>System, Database Options.</summary>
     Private Function OpenOptions() As frmDB
-        Main.MenuItem6.PerformClick()
+        Main.mitDatabase.PerformClick()
         Return Application.OpenForms.OfType(Of frmDB)().Last()
     End Function
 

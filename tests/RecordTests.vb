@@ -334,12 +334,12 @@ Public Class RecordTests
             New KeyValuePair(Of Object, Panel)(Main.tbbView, Main.pnlView),
             New KeyValuePair(Of Object, Panel)(Main.tbbPost, Main.pnlPost),
             New KeyValuePair(Of Object, Panel)(Main.tbbMaint, Main.pnlMaintenance),
-            New KeyValuePair(Of Object, Panel)(Main.MenuItem1, Main.pnlAbout),
+            New KeyValuePair(Of Object, Panel)(Main.mitAbout, Main.pnlAbout),
             New KeyValuePair(Of Object, Panel)(Main.mitSearch, Main.pnlSearch),
             New KeyValuePair(Of Object, Panel)(Main.mitEnquire, Main.pnlEnquire),
             New KeyValuePair(Of Object, Panel)(Main.mitView, Main.pnlView),
-            New KeyValuePair(Of Object, Panel)(Main.MenuItem4, Main.pnlPost),
-            New KeyValuePair(Of Object, Panel)(Main.MenuItem8, Main.pnlMaintenance)}
+            New KeyValuePair(Of Object, Panel)(Main.mitPost, Main.pnlPost),
+            New KeyValuePair(Of Object, Panel)(Main.mitMaint, Main.pnlMaintenance)}
         For Each Click As KeyValuePair(Of Object, Panel) In Clicks
             If TypeOf Click.Key Is ToolBarButton Then
                 Toolbar(Main, CType(Click.Key, ToolBarButton))

@@ -15,7 +15,7 @@ Public Class TrialTests
         Assert.Equal("You have 1 day remaining to try this software.", Dialogs.Said(0))
         Assert.Equal("Trial Version (1.02)", Main.lblAbout.Text)
         ' Storing the database's place again keeps the date the trial counts from.
-        Main.MenuItem6.PerformClick()
+        Main.mitDatabase.PerformClick()
         Dim Options As frmDB = Application.OpenForms.OfType(Of frmDB)().Last()
         Dialogs.Answer(Path.Combine(Folder, "moved.sdf"))
         Options.btnDB_Path.PerformClick()
