@@ -673,15 +673,13 @@ Module DatabaseText
     ''' the query fails.
     ''' </summary>
     Public Function fRetrieveId(ByVal MyTableName As String, ByVal MyField As String, ByVal MyKeyValue As String, ByVal MyKeyField As String) As Integer
-        Dim iholder As Integer
         Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
         Dim cmd As SqlCeCommand = mycn.CreateCommand()
         cmd.CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyKeyField & "=?"
         cmd.Parameters.Add(New SqlCeParameter("iKeyValue", If(MyKeyValue, "")))
         Try
             mycn.Open()
-            iholder = CInt(cmd.ExecuteScalar())
-            Return iholder
+            Return CInt(cmd.ExecuteScalar())
         Catch ex As SqlCeException
             ShowWaitCursor(False)
             MsgBox(ex.Message, MsgBoxStyle.OKOnly, gvMsgHeader)
@@ -796,9 +794,6 @@ Module DatabaseText
     Public Sub pUpdateDbDetails(ByVal iUpdateType As String, ByVal iTitle As String, ByVal iArtist As String, ByVal iProducer As String, ByVal iAlbum As String, ByVal iCategoryId As Integer, ByVal iRateId As Integer, ByVal iTypeId As Integer, ByVal iTrack_Number As Integer, ByVal iPlay_Time As Double, ByVal iYear_Released As Integer, ByVal iStudio As String, ByVal iLyrics_by As String, ByVal iMusic_by As String, ByVal iRemarks As String, ByVal iSearch As String, ByVal iImage As String, ByVal iRecordId As Integer)
         Dim mycn As New SqlCeConnection("DataSource=" & gvCurrentDatabase)
         Dim cmdUpSert As SqlCeCommand = mycn.CreateCommand()
-        Dim cmdInsert As SqlCeCommand = mycn.CreateCommand()
-        Dim cmdUpdate As SqlCeCommand = mycn.CreateCommand()
-        Dim cmdCommand As SqlCeCommand = mycn.CreateCommand()
         If iUpdateType = "Insert" Then
             cmdUpSert.CommandText = "Insert into tRecords(iTitle,iArtist,iProducer,iAlbum,iCategoryId,iRateId,iTypeId,iTrack_Number,iPlay_Time,iYear_Released,iStudio,iLyrics_by,iMusic_by,iRemarks,iSearch,iImage)Values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
         Else
@@ -928,8 +923,6 @@ Module DatabaseText
     ''' a fresh read of the database.
     ''' </summary>
     Public Sub gpDbExport(ByVal MyRecord As Integer)
-        Dim Quotes As Boolean = True
-        Dim pLineTxt As Boolean = True
         Dim MyRow As DataRow
         Dim iMyDetail As String
         Dim iFilter As String

@@ -27,7 +27,7 @@ Public Class frmDB
             If File.Exists(gvCurrentFolder & gvDatabaseName) Then
                 File.Delete(gvCurrentFolder & gvDatabaseName)
             End If
-            Call DatabaseText.pCreateDB(IIf(cbxDB_Purge.Checked, True, False), gvDatabaseName)
+            Call DatabaseText.pCreateDB(cbxDB_Purge.Checked, gvDatabaseName)
             DatabaseText.pLoadDbStats(lblDB_Size, lblDB_Records, txtDb_Current)
             ' Clear removes only the cached rows. The tRecords columns stay, so pDeclareColumns
             ' does not need to run again.

@@ -353,18 +353,18 @@ Partial Public Class frmMain
             '*  OF VIEW & POST PANELS        *'
             '*********************************'
 
-            pnlDetails_Main.BackColor = Color.FromArgb(CType(140, Byte), CType(255, Byte), CType(140, Byte))
-            pnlDetails_Other.BackColor = Color.FromArgb(CType(140, Byte), CType(255, Byte), CType(140, Byte))
-            pnlDetails_image.BackColor = Color.FromArgb(CType(140, Byte), CType(255, Byte), CType(140, Byte))
+            pnlDetails_Main.BackColor = Color.FromArgb(140, 255, 140)
+            pnlDetails_Other.BackColor = Color.FromArgb(140, 255, 140)
+            pnlDetails_image.BackColor = Color.FromArgb(140, 255, 140)
             pnlDetails_Main.Enabled = False
             pnlDetails_Other.Enabled = False
             pnlDetails_image.Enabled = False
             tclDetails.BringToFront()
 
         ElseIf PanelName.Text = "Post" Then
-            pnlDetails_Main.BackColor = Color.FromArgb(CType(148, Byte), CType(214, Byte), CType(255, Byte))
-            pnlDetails_Other.BackColor = Color.FromArgb(CType(148, Byte), CType(214, Byte), CType(255, Byte))
-            pnlDetails_image.BackColor = Color.FromArgb(CType(148, Byte), CType(214, Byte), CType(255, Byte))
+            pnlDetails_Main.BackColor = Color.FromArgb(148, 214, 255)
+            pnlDetails_Other.BackColor = Color.FromArgb(148, 214, 255)
+            pnlDetails_image.BackColor = Color.FromArgb(148, 214, 255)
             pnlDetails_Main.Enabled = False
             pnlDetails_Other.Enabled = False
             pnlDetails_image.Enabled = False
@@ -473,8 +473,7 @@ Partial Public Class frmMain
     Private Sub btnMaint_Insert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMaint_Insert.Click
         ' Index 0 leaves gvInputTable empty, so insert is blocked until a table is chosen.
         If cboMaint.SelectedIndex = 0 Then
-            Dim sMsg As MsgBoxResult
-            sMsg = MsgBox("Please select maintenance type.", CType(MsgBoxStyle.OKOnly, MsgBoxStyle), gvMsgHeader)
+            MsgBox("Please select maintenance type.", MsgBoxStyle.OKOnly, gvMsgHeader)
             cboMaint.Focus()
             Exit Sub
         End If
@@ -495,11 +494,9 @@ Partial Public Class frmMain
 
         ' "<NA>" marks the default entry of each list, which can be neither edited nor deleted.
         If txtMaint.Text = "<NA>" Then
-            Dim sMsg As MsgBoxResult
-            sMsg = MsgBox("Cannot edit default record.", CType(MsgBoxStyle.OKOnly, MsgBoxStyle), gvMsgHeader)
+            MsgBox("Cannot edit default record.", MsgBoxStyle.OKOnly, gvMsgHeader)
         ElseIf txtMaint.Text = "" Then
-            Dim sMsg As MsgBoxResult
-            sMsg = MsgBox("Please select a description to edit.", CType(MsgBoxStyle.OKOnly, MsgBoxStyle), gvMsgHeader)
+            MsgBox("Please select a description to edit.", MsgBoxStyle.OKOnly, gvMsgHeader)
         Else
             gvInputMode = "Edit"
             Call MaintButtonUpdate()
@@ -577,8 +574,7 @@ Partial Public Class frmMain
     Private Sub btnMaint_Update_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMaint_Update.Click
 
         If txtMaint.Text = "" Then
-            Dim sMsg As MsgBoxResult
-            sMsg = MsgBox("Please enter description.", CType(MsgBoxStyle.OKOnly, MsgBoxStyle), gvMsgHeader)
+            MsgBox("Please enter description.", MsgBoxStyle.OKOnly, gvMsgHeader)
             txtMaint.Focus()
             Exit Sub
         Else
@@ -607,11 +603,9 @@ Partial Public Class frmMain
         Dim IdField As String
 
         If txtMaint.Text = "<NA>" Then
-            Dim sMsg As MsgBoxResult
-            sMsg = MsgBox("Cannot delete default record.", CType(MsgBoxStyle.OKOnly, MsgBoxStyle), gvMsgHeader)
+            MsgBox("Cannot delete default record.", MsgBoxStyle.OKOnly, gvMsgHeader)
         ElseIf txtMaint.Text = "" Then
-            Dim sMsg As MsgBoxResult
-            sMsg = MsgBox("Please select a description to delete.", CType(MsgBoxStyle.OKOnly, MsgBoxStyle), gvMsgHeader)
+            MsgBox("Please select a description to delete.", MsgBoxStyle.OKOnly, gvMsgHeader)
         Else
             If gvInputTable = "tCategory" Then
                 IdField = "iCategoryId"

@@ -211,7 +211,7 @@ Partial Public Class frmMain
             txtDetails_Music.Text = Myrows(0)("iMusic_by")
             txtDetails_Search.Text = Myrows(0)("iSearch")
             txtDetails_Remarks.Text = Myrows(0)("iRemarks")
-            If pbxDetails_Image.Image Is Nothing <> True Then
+            If pbxDetails_Image.Image IsNot Nothing Then
                 pbxDetails_Image.Image.Dispose()
                 pbxDetails_Image.Image = Nothing
             End If
