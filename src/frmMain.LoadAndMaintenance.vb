@@ -45,7 +45,7 @@ Partial Public Class frmMain
         Dim dgImage As DataGridTextBoxColumn
         Dim dgPlaying_Time As DataGridTextBoxColumn
         Dim dgRecord As Windows.Forms.DataGridTextBoxColumn
-        Dim tsRecords As DataGridTableStyle                                                 'NEW the table style can be changed to suite the desired purpose.
+        Dim tsRecords As DataGridTableStyle                                                 'The table style can be changed to suite the desired purpose.
         Dim devC As Date                                                                    'NEW Show the file creation date on device.
         Dim demo As Short                                                                   'NEW Show the demo setting.
         Dim output As String                                                                'NEW Show how much time left for the demo
@@ -71,8 +71,8 @@ Partial Public Class frmMain
 
         Call pGetCurrentFolder()
         ' pCheckForDB must run before pdbVersion and before the creation time is read, because on
-        ' first start it copies the database files into place.
-        Call pCheckForDB()                                                                  'If the database is not found on the first startup, the program will automatically copy the necessary files.
+        ' first start it writes the settings file and creates the database.
+        Call pCheckForDB()                                                                  'If the database is not found on the first startup, the program creates it.
         ' This sets gvDemoVersion, which the trial checks below read, so it must stay ahead of
         ' them.
         Call pdbVersion()                                                                   'Check the registration status and returns gvdemoversion
@@ -90,13 +90,13 @@ Partial Public Class frmMain
         '*            OPEN DATABASE      *'
         '*********************************'
 
-        Call pDeclareColumns()                                                              'NEW Descriptions will be added to the first row when opening the program if there is no data in the database
+        Call pDeclareColumns()                                                              'Declares the columns of the in-memory record table.
 
         '*********************************'
         '*        SET GRID F="Output"    *'
         '*********************************'
 
-        tsRecords = New DataGridTableStyle                                                  'NEW Table style to be used when displaying the search results.
+        tsRecords = New DataGridTableStyle                                                  'Table style to be used when displaying the search results.
         ' The grid applies this style only when MappingName equals the TableName of the bound
         ' table. Each column's MappingName must likewise equal a column name, or that column is
         ' not shown.
@@ -450,7 +450,7 @@ Partial Public Class frmMain
         cboMaint.Enabled = True
         lbxMaint.Enabled = True
 
-        impMenu.Enabled = False             'Site import menu will be turned off in browse mode.
+        impMenu.Enabled = False             'The soft keyboard is turned off in browse mode.
     End Sub
 
     ''' <summary>
@@ -467,7 +467,7 @@ Partial Public Class frmMain
         cboMaint.Enabled = False
         lbxMaint.Enabled = False
 
-        impMenu.Enabled = True             'Site import menu will be turned on in update mode.
+        impMenu.Enabled = True             'The soft keyboard is turned on in update mode.
     End Sub
 
     Private Sub btnMaint_Insert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMaint_Insert.Click
