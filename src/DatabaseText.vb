@@ -349,7 +349,7 @@ Module DatabaseText
                             ByVal iPlay_TimeFlag As Boolean, ByVal iYear_ReleasedFlag As Boolean, ByVal iStudioFlag As Boolean,
                             ByVal iLyrics_byFlag As Boolean, ByVal iMusic_byFlag As Boolean, ByVal iSearchFlag As Boolean,
                             ByVal iRemarksFlag As Boolean, ByVal iImageFlag As Boolean)
-        Dim ipp As Short
+        Dim iPiece As Short
         Dim lineCount As Integer = 0
         Dim ImportFlag As Boolean
         Dim lineTxt As String
@@ -427,36 +427,36 @@ Module DatabaseText
                     ' With a separator appended, the last field is followed by a separator like
                     ' every other field.
                     lineTxt &= iSeperator
-                    ipp = 1
-                    ' Title is always the first field. ipp moves on only for flagged fields, so
+                    iPiece = 1
+                    ' Title is always the first field. iPiece moves on only for flagged fields, so
                     ' the file must hold just the flagged fields, in the order read below. With
                     ' only Artist and Year flagged, the line "Song;Singer;1999" takes Artist from
                     ' piece 2 and Year from piece 3.
-                    iTitle = fGetPiece(lineTxt, ipp, iSeperator)
+                    iTitle = fGetPiece(lineTxt, iPiece, iSeperator)
                     If iArtistFlag = True Then
-                        ipp += 1
-                        iArtist = Left(fGetPiece(lineTxt, ipp, iSeperator), 50)
+                        iPiece += 1
+                        iArtist = Left(fGetPiece(lineTxt, iPiece, iSeperator), 50)
                     Else
                         iArtist = ""
                     End If
                     If iProducerFlag = True Then
-                        ipp += 1
-                        iProducer = Left(fGetPiece(lineTxt, ipp, iSeperator), 50)
+                        iPiece += 1
+                        iProducer = Left(fGetPiece(lineTxt, iPiece, iSeperator), 50)
                     Else
                         iProducer = ""
                     End If
                     If iAlbumFlag = True Then
-                        ipp += 1
-                        iAlbum = Left(fGetPiece(lineTxt, ipp, iSeperator), 50)
+                        iPiece += 1
+                        iAlbum = Left(fGetPiece(lineTxt, iPiece, iSeperator), 50)
                     Else
                         iAlbum = ""
                     End If
                     If iCategoryFlag = True Then
-                        ipp += 1
+                        iPiece += 1
                         ' Descriptions are cut to 30 characters before the lookup, so a stored
                         ' description longer than 30 characters never matches and falls back to id
                         ' 1.
-                        iCategoryDescription = Left(fGetPiece(lineTxt, ipp, iSeperator), 30)
+                        iCategoryDescription = Left(fGetPiece(lineTxt, iPiece, iSeperator), 30)
                         If iTestFlag = False Then
                             cmdCategorySearch.Parameters("iDescription").Value = iCategoryDescription
                             cmdCategorySearch.Prepare()
@@ -471,8 +471,8 @@ Module DatabaseText
                         iCategoryId = 1
                     End If
                     If iRateFlag = True Then
-                        ipp += 1
-                        iRateDescription = Left(fGetPiece(lineTxt, ipp, iSeperator), 30)
+                        iPiece += 1
+                        iRateDescription = Left(fGetPiece(lineTxt, iPiece, iSeperator), 30)
                         If iTestFlag = False Then
                             cmdRateSearch.Parameters("iDescription").Value = iRateDescription
                             cmdRateSearch.Prepare()
@@ -484,8 +484,8 @@ Module DatabaseText
                         iRateId = 1
                     End If
                     If iTypeFlag = True Then
-                        ipp += 1
-                        iTypeDescription = Left(fGetPiece(lineTxt, ipp, iSeperator), 30)
+                        iPiece += 1
+                        iTypeDescription = Left(fGetPiece(lineTxt, iPiece, iSeperator), 30)
                         If iTestFlag = False Then
                             cmdTypeSearch.Parameters("iDescription").Value = iTypeDescription
                             cmdTypeSearch.Prepare()
@@ -497,8 +497,8 @@ Module DatabaseText
                         iTypeId = 1
                     End If
                     If iTrack_NumberFlag = True Then
-                        ipp += 1
-                        lString = fGetPiece(lineTxt, ipp, iSeperator)
+                        iPiece += 1
+                        lString = fGetPiece(lineTxt, iPiece, iSeperator)
                         If IsNumeric(lString) Then
                             ' The value goes into a Short, so numbers outside -32768 to 32767
                             ' raise an overflow that ends the import at this line. A decimal is
@@ -511,8 +511,8 @@ Module DatabaseText
                         iTrack_Number = 0
                     End If
                     If iPlay_TimeFlag = True Then
-                        ipp += 1
-                        lString = fGetPiece(lineTxt, ipp, iSeperator)
+                        iPiece += 1
+                        lString = fGetPiece(lineTxt, iPiece, iSeperator)
                         If IsNumeric(lString) Then
                             ' IsNumeric and CDbl both follow the device's culture, so the decimal
                             ' separator in the file must match it.
@@ -524,8 +524,8 @@ Module DatabaseText
                         iPlay_Time = 0.0
                     End If
                     If iYear_ReleasedFlag = True Then
-                        ipp += 1
-                        lString = fGetPiece(lineTxt, ipp, iSeperator)
+                        iPiece += 1
+                        lString = fGetPiece(lineTxt, iPiece, iSeperator)
                         If IsNumeric(lString) Then
                             ' The year is a Short as well, so the same range and rounding apply.
                             iYear_Released = CInt(lString)
@@ -536,38 +536,38 @@ Module DatabaseText
                         iYear_Released = 0
                     End If
                     If iStudioFlag = True Then
-                        ipp += 1
-                        iStudio = Left(fGetPiece(lineTxt, ipp, iSeperator), 50)
+                        iPiece += 1
+                        iStudio = Left(fGetPiece(lineTxt, iPiece, iSeperator), 50)
                     Else
                         iStudio = ""
                     End If
                     If iLyrics_byFlag = True Then
-                        ipp += 1
-                        iLyrics_by = Left(fGetPiece(lineTxt, ipp, iSeperator), 50)
+                        iPiece += 1
+                        iLyrics_by = Left(fGetPiece(lineTxt, iPiece, iSeperator), 50)
                     Else
                         iLyrics_by = ""
                     End If
                     If iMusic_byFlag = True Then
-                        ipp += 1
-                        iMusic_by = Left(fGetPiece(lineTxt, ipp, iSeperator), 50)
+                        iPiece += 1
+                        iMusic_by = Left(fGetPiece(lineTxt, iPiece, iSeperator), 50)
                     Else
                         iMusic_by = ""
                     End If
                     If iSearchFlag = True Then
-                        ipp += 1
-                        iSearch = Left(fGetPiece(lineTxt, ipp, iSeperator), 50)
+                        iPiece += 1
+                        iSearch = Left(fGetPiece(lineTxt, iPiece, iSeperator), 50)
                     Else
                         iSearch = ""
                     End If
                     If iRemarksFlag = True Then
-                        ipp += 1
-                        iRemarks = Left(fGetPiece(lineTxt, ipp, iSeperator), 100)
+                        iPiece += 1
+                        iRemarks = Left(fGetPiece(lineTxt, iPiece, iSeperator), 100)
                     Else
                         iRemarks = ""
                     End If
                     If iImageFlag = True Then
-                        ipp += 1
-                        iImage = Left(fGetPiece(lineTxt, ipp, iSeperator), 200)
+                        iPiece += 1
+                        iImage = Left(fGetPiece(lineTxt, iPiece, iSeperator), 200)
                     Else
                         iImage = ""
                     End If

@@ -163,7 +163,7 @@ Partial Class frmDB
     Friend WithEvents MainMenu As System.Windows.Forms.MainMenu
 #End Region
 
-Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents InputPanel1 As Microsoft.WindowsCE.Forms.InputPanel
